@@ -42,6 +42,7 @@ Public Class FormTests
 
     Private ReadOnly form As New Form1()
     Private ReadOnly box As PictureBox
+    Private ReadOnly folder As String = Path.GetDirectoryName(GetType(Form1).Assembly.Location)
 
     Public Sub New()
         form.Show()
@@ -166,5 +167,16 @@ Public Class FormTests
         Assert.NotEqual(background, Pixel(100, 100))
         Click("Button1")
         Assert.Equal(background, Pixel(100, 100))
+    End Sub
+
+    <Fact>
+    Public Sub ShopResizesTheWindowAndShowsThePictureBeforeTheHandOff()
+        Environment.CurrentDirectory = folder
+        Assert.Throws(Of ComponentModel.Win32Exception)(Sub() Click("Button3"))
+        Dim height = Screen.PrimaryScreen.WorkingArea.Height
+        Assert.Equal(0, form.Top)
+        Assert.Equal(height, form.Height)
+        Assert.Equal(CInt(height / 1.4), form.Width)
+        Assert.Equal(New Size(50, 70), box.Image.Size)
     End Sub
 End Class
