@@ -179,4 +179,13 @@ Public Class FormTests
         Assert.Equal(CInt(height / 1.4), form.Width)
         Assert.Equal(New Size(50, 70), box.Image.Size)
     End Sub
+
+    <Fact>
+    Public Sub HelpDocumentIsHandedOnWithoutError()
+        Dim help = File.ReadAllText(Path.Combine(folder, "软件使用必读.mht"))
+        Assert.StartsWith("MIME-Version: 1.0", help)
+        Assert.Contains("multipart/related", help)
+        Environment.CurrentDirectory = folder
+        Click("Button4")
+    End Sub
 End Class
