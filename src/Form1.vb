@@ -89,7 +89,7 @@ Public Class Form1
             Case MouseButtons.Right
                 Label3.Text = "右键抬起"
                 Label5.BackColor = Color.FromArgb(0, 192, 0)
-                mypen.Color = Color.DarkGreen
+                mypen.Color = Color.FromArgb(0, 192, 0)
             Case MouseButtons.XButton1
                 Label3.Text = "X1键抬起"
                 Label5.BackColor = Color.DeepPink

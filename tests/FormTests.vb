@@ -87,20 +87,20 @@ Public Class FormTests
     End Sub
 
     <Theory>
-    <InlineData(MouseButtons.Left, "左键", &HFFFF4500, &HFFC00000, &HFFC00000)>
-    <InlineData(MouseButtons.Middle, "中键", &HFF00BFFF, &HFF0000C0, &HFF0000C0)>
-    <InlineData(MouseButtons.Right, "右键", &HFF00FF00, &HFF00C000, &HFF006400)>
-    <InlineData(MouseButtons.XButton1, "X1键", &HFFFF69B4, &HFFFF1493, &HFFFF1493)>
-    <InlineData(MouseButtons.XButton2, "X2键", &HFFFFEFD5, &HFFEEE8AA, &HFFEEE8AA)>
-    Public Sub EachButtonShowsItsPressReleaseAndDoubleClick(button As MouseButtons, name As String, pressed As Integer, releasedSwatch As Integer, releasedPen As Integer)
+    <InlineData(MouseButtons.Left, "左键", &HFFFF4500, &HFFC00000)>
+    <InlineData(MouseButtons.Middle, "中键", &HFF00BFFF, &HFF0000C0)>
+    <InlineData(MouseButtons.Right, "右键", &HFF00FF00, &HFF00C000)>
+    <InlineData(MouseButtons.XButton1, "X1键", &HFFFF69B4, &HFFFF1493)>
+    <InlineData(MouseButtons.XButton2, "X2键", &HFFFFEFD5, &HFFEEE8AA)>
+    Public Sub EachButtonShowsItsPressReleaseAndDoubleClick(button As MouseButtons, name As String, pressed As Integer, released As Integer)
         Mouse("OnMouseDown", button, 100, 100)
         Assert.Equal(name & "按下", Shown("Label3"))
         Assert.Equal(pressed, form.Controls("Label5").BackColor.ToArgb())
         Assert.Equal(pressed, Pixel(100, 100))
         Mouse("OnMouseUp", button, 200, 100)
         Assert.Equal(name & "抬起", Shown("Label3"))
-        Assert.Equal(releasedSwatch, form.Controls("Label5").BackColor.ToArgb())
-        Assert.Equal(releasedPen, Pixel(200, 100))
+        Assert.Equal(released, form.Controls("Label5").BackColor.ToArgb())
+        Assert.Equal(released, Pixel(200, 100))
         Mouse("OnMouseDoubleClick", button, 200, 100)
         Assert.Equal(name & "双击", Shown("Label4"))
     End Sub
