@@ -126,6 +126,7 @@ Public Class Form1
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Clearing Image repaints the box, which wipes the dots.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Nothing
     End Sub
 
@@ -145,6 +146,7 @@ L0:
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Nothing
         Me.Top = 0
         Me.Height = Screen.PrimaryScreen.WorkingArea.Height
