@@ -2,13 +2,13 @@ Public Class Form1
     ''' <summary>
     ''' Net wheel steps, up minus down.
     ''' </summary>
-    Dim times As Integer
+    Dim wheelSteps As Integer
     Dim Drawdot As Boolean
     Dim bmp As Bitmap
     Dim mypen As New Pen(Color.Red, 3)
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        times = 0
+        wheelSteps = 0
         Drawdot = False
         Label4.Text = ""
     End Sub
@@ -29,11 +29,11 @@ Public Class Form1
         ' Each event counts one step whatever its size: a Delta of 240 adds 1, not 2, and any zero
         ' or negative Delta subtracts 1.
         If e.Delta > 0 Then
-            times = times + 1
+            wheelSteps = wheelSteps + 1
         Else
-            times = times - 1
+            wheelSteps = wheelSteps - 1
         End If
-        Label2.Text = "滚轮转动：" & times
+        Label2.Text = "滚轮转动：" & wheelSteps
     End Sub
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         Dim mygraphics As Graphics = PictureBox1.CreateGraphics()
